@@ -1,0 +1,192 @@
+Imports System.Web.UI
+Imports System.Web.UI.HtmlControls
+
+Namespace ASP
+    Public Class ns_nurseshome_aspx
+        Inherits Global.NS_NursesHome
+
+        Private Shared __initialized As Boolean
+        Private Shared __stringResource As Object
+        Private Shared __fileDependencies As Object
+
+        <DebuggerNonUserCode()>
+        Public Sub New()
+            Me.AppRelativeVirtualPath = "~/NS/NursesHome.aspx"
+            If Not __initialized Then
+                __stringResource = Me.ReadStringResource()
+                Dim dependencies(7) As String
+                dependencies(0) = "~/NS/NursesHome.aspx"
+                dependencies(1) = "~/NS/NursesHome.master"
+                dependencies(2) = "~/NS/NursesHome.master.vb"
+                dependencies(3) = "~/UIComponents/Alerts.ascx"
+                dependencies(4) = "~/UIComponents/Alerts.ascx.vb"
+                dependencies(5) = "~/UIComponents/ToolBar.ascx"
+                dependencies(6) = "~/UIComponents/ToolBar.ascx.vb"
+                dependencies(7) = "~/NS/NursesHome.aspx.vb"
+                __fileDependencies = GetWrappedFileDependencies(dependencies)
+                __initialized = True
+            End If
+        End Sub
+
+        Protected Overrides ReadOnly Property SupportAutoEvents As Boolean
+            Get
+                Return False
+            End Get
+        End Property
+
+        <DebuggerNonUserCode()>
+        Private Sub __BuildControlContent1(ByVal __ctrl As Control)
+            __ctrl.SetRenderMethodDelegate(New RenderMethod(AddressOf __RenderContent1))
+        End Sub
+
+        Private Sub __RenderContent1(ByVal __w As HtmlTextWriter, ByVal parameterContainer As Control)
+            Me.WriteUTF8ResourceString(__w, 0, 522, True)
+            __w.Write(System.Web.HttpUtility.JavaScriptStringEncode(Request("Mode")))
+            __w.Write("'.length != 0) {" & vbCrLf & "                SetScreen('")
+            __w.Write(System.Web.HttpUtility.JavaScriptStringEncode(Request("Mode")))
+            Me.WriteUTF8ResourceString(__w, 522, 6765, True)
+            System.DateTime.Now.ToString("dd/MM/yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture)
+            Me.WriteUTF8ResourceString(__w, 7287, 21042, True)
+            __w.Write(Session("OutletCode"))
+            __w.Write("';" & vbCrLf & "                }" & vbCrLf & "                var callForm = '")
+            __w.Write(System.Web.HttpUtility.JavaScriptStringEncode(Request("Module")))
+            Me.WriteUTF8ResourceString(__w, 28329, 5056, True)
+            __w.Write(System.DateTime.Now.ToString("dd/MM/yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture))
+            Me.WriteUTF8ResourceString(__w, 33385, 683, True)
+            __w.Write(System.DateTime.Now.ToString("dd/MM/yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture))
+            Me.WriteUTF8ResourceString(__w, 34068, 681, True)
+            __w.Write(System.DateTime.Now.ToString("dd/MM/yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture))
+            Me.WriteUTF8ResourceString(__w, 34749, 4182, True)
+            __w.Write(Session("OutletCode"))
+            Me.WriteUTF8ResourceString(__w, 38931, 1015, True)
+            __w.Write(Session("OutletCode"))
+            Me.WriteUTF8ResourceString(__w, 39946, 2985, True)
+            __w.Write(Session("OutletCode"))
+            Me.WriteUTF8ResourceString(__w, 42931, 12943, True)
+        End Sub
+
+        <DebuggerNonUserCode()>
+        Private Function __BuildControltxtCleanReason() As HtmlTextArea
+            Dim ctrl As New HtmlTextArea()
+            txtCleanReason = ctrl
+            ctrl.TemplateControl = Me
+            ctrl.ID = "txtCleanReason"
+            DirectCast(ctrl, IAttributeAccessor).SetAttribute("class", "Mandatory")
+            DirectCast(ctrl, IAttributeAccessor).SetAttribute("placeholder", "Remarks")
+            DirectCast(ctrl, IAttributeAccessor).SetAttribute("maxlength", "90")
+            DirectCast(ctrl, IAttributeAccessor).SetAttribute("style", "margin: 5px; width: 96%; height: 70px;resize:none;")
+            Return ctrl
+        End Function
+
+        <DebuggerNonUserCode()>
+        Private Function __BuildControlhdnCleanIpno() As HtmlInputHidden
+            Dim ctrl As New HtmlInputHidden()
+            hdnCleanIpno = ctrl
+            ctrl.TemplateControl = Me
+            DirectCast(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
+            ctrl.ID = "hdnCleanIpno"
+            Return ctrl
+        End Function
+
+        <DebuggerNonUserCode()>
+        Private Function __BuildControlhdnCleanDocode() As HtmlInputHidden
+            Dim ctrl As New HtmlInputHidden()
+            hdnCleanDocode = ctrl
+            ctrl.TemplateControl = Me
+            DirectCast(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
+            ctrl.ID = "hdnCleanDocode"
+            Return ctrl
+        End Function
+
+        <DebuggerNonUserCode()>
+        Private Function __BuildControlhdnCleanBdcode() As HtmlInputHidden
+            Dim ctrl As New HtmlInputHidden()
+            hdnCleanBdcode = ctrl
+            ctrl.TemplateControl = Me
+            DirectCast(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
+            ctrl.ID = "hdnCleanBdcode"
+            Return ctrl
+        End Function
+
+        <DebuggerNonUserCode()>
+        Private Function __BuildControlhdnCleanStatus() As HtmlInputHidden
+            Dim ctrl As New HtmlInputHidden()
+            hdnCleanStatus = ctrl
+            ctrl.TemplateControl = Me
+            DirectCast(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
+            ctrl.ID = "hdnCleanStatus"
+            Return ctrl
+        End Function
+
+        <DebuggerNonUserCode()>
+        Private Function __BuildControlDivExternAdm() As HtmlGenericControl
+            Dim ctrl As New HtmlGenericControl("div")
+            DivExternAdm = ctrl
+            ctrl.TemplateControl = Me
+            ctrl.ID = "DivExternAdm"
+            DirectCast(ctrl, IAttributeAccessor).SetAttribute("name", "DivExternAdm")
+            DirectCast(ctrl, IAttributeAccessor).SetAttribute("style", "position: absolute;" & vbCrLf & "        display: none; height: auto; width: auto; box-shadow: rgb(166, 167, 169) 0px 3px 19px 1px;" & vbCrLf & "        background-color: White")
+            Dim parser As IParserAccessor = ctrl
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(55874, 1369, True))
+            Return ctrl
+        End Function
+
+        <DebuggerNonUserCode()>
+        Private Sub __BuildControlContent2(ByVal __ctrl As Control)
+            Dim cleanReason As HtmlTextArea
+            Dim cleanIpno, cleanDocode, cleanBdcode, cleanStatus As HtmlInputHidden
+            Dim externAdm As HtmlGenericControl
+            Dim parser As IParserAccessor = __ctrl
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(57243, 1367, True))
+            cleanReason = __BuildControltxtCleanReason()
+            parser.AddParsedSubObject(cleanReason)
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(58610, 515, True))
+            cleanIpno = __BuildControlhdnCleanIpno()
+            parser.AddParsedSubObject(cleanIpno)
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                "))
+            cleanDocode = __BuildControlhdnCleanDocode()
+            parser.AddParsedSubObject(cleanDocode)
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                "))
+            cleanBdcode = __BuildControlhdnCleanBdcode()
+            parser.AddParsedSubObject(cleanBdcode)
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                "))
+            cleanStatus = __BuildControlhdnCleanStatus()
+            parser.AddParsedSubObject(cleanStatus)
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(59125, 8780, True))
+            externAdm = __BuildControlDivExternAdm()
+            parser.AddParsedSubObject(externAdm)
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf))
+        End Sub
+
+        <DebuggerNonUserCode()>
+        Private Sub __BuildControlTree(ByVal __ctrl As ns_nurseshome_aspx)
+            __ctrl.Title = ""
+            __ctrl.MasterPageFile = "~/NS/NursesHome.master"
+            InitializeCulture()
+            AddContentTemplate("head", New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControlContent1)))
+            AddContentTemplate("ContentPlaceHolder1", New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControlContent2)))
+            Dim parser As IParserAccessor = __ctrl
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf))
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf))
+        End Sub
+
+        <DebuggerNonUserCode()>
+        Protected Overrides Sub FrameworkInitialize()
+            MyBase.FrameworkInitialize()
+            Me.SetStringResourcePointer(__stringResource, 0)
+            __BuildControlTree(Me)
+            AddWrappedFileDependencies(__fileDependencies)
+            Request.ValidateInput()
+        End Sub
+
+        <DebuggerNonUserCode()>
+        Public Overrides Function GetTypeHashCode() As Integer
+            Return -367368401
+        End Function
+
+        <DebuggerNonUserCode()>
+        Public Overrides Sub ProcessRequest(ByVal context As System.Web.HttpContext)
+            MyBase.ProcessRequest(context)
+        End Sub
+    End Class
+End Namespace
