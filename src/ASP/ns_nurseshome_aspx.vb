@@ -4,6 +4,7 @@ Imports System.Web.UI.HtmlControls
 Namespace ASP
     Public Class ns_nurseshome_aspx
         Inherits Global.NS_NursesHome
+        Implements System.Web.SessionState.IRequiresSessionState
 
         Private Shared __initialized As Boolean
         Private Shared __stringResource As Object
@@ -40,29 +41,29 @@ Namespace ASP
         End Sub
 
         Private Sub __RenderContent1(ByVal __w As HtmlTextWriter, ByVal parameterContainer As Control)
-            Me.WriteUTF8ResourceString(__w, 0, 522, True)
+            Me.WriteUTF8ResourceString(__w, 0, 914, True)
             __w.Write(System.Web.HttpUtility.JavaScriptStringEncode(Request("Mode")))
             __w.Write("'.length != 0) {" & vbCrLf & "                SetScreen('")
             __w.Write(System.Web.HttpUtility.JavaScriptStringEncode(Request("Mode")))
-            Me.WriteUTF8ResourceString(__w, 522, 6765, True)
+            Me.WriteUTF8ResourceString(__w, 914, 14, True)
             System.DateTime.Now.ToString("dd/MM/yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture)
-            Me.WriteUTF8ResourceString(__w, 7287, 21042, True)
+            Me.WriteUTF8ResourceString(__w, 928, 60, True)
             __w.Write(Session("OutletCode"))
             __w.Write("';" & vbCrLf & "                }" & vbCrLf & "                var callForm = '")
             __w.Write(System.Web.HttpUtility.JavaScriptStringEncode(Request("Module")))
-            Me.WriteUTF8ResourceString(__w, 28329, 5056, True)
+            Me.WriteUTF8ResourceString(__w, 988, 94, True)
             __w.Write(System.DateTime.Now.ToString("dd/MM/yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture))
-            Me.WriteUTF8ResourceString(__w, 33385, 683, True)
+            Me.WriteUTF8ResourceString(__w, 1082, 51, True)
             __w.Write(System.DateTime.Now.ToString("dd/MM/yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture))
-            Me.WriteUTF8ResourceString(__w, 34068, 681, True)
+            Me.WriteUTF8ResourceString(__w, 1133, 47, True)
             __w.Write(System.DateTime.Now.ToString("dd/MM/yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture))
-            Me.WriteUTF8ResourceString(__w, 34749, 4182, True)
+            Me.WriteUTF8ResourceString(__w, 1180, 16, True)
             __w.Write(Session("OutletCode"))
-            Me.WriteUTF8ResourceString(__w, 38931, 1015, True)
+            Me.WriteUTF8ResourceString(__w, 1196, 87, True)
             __w.Write(Session("OutletCode"))
-            Me.WriteUTF8ResourceString(__w, 39946, 2985, True)
+            Me.WriteUTF8ResourceString(__w, 1283, 100, True)
             __w.Write(Session("OutletCode"))
-            Me.WriteUTF8ResourceString(__w, 42931, 12943, True)
+            Me.WriteUTF8ResourceString(__w, 1383, 1686, True)
         End Sub
 
         <DebuggerNonUserCode()>
@@ -127,7 +128,7 @@ Namespace ASP
             DirectCast(ctrl, IAttributeAccessor).SetAttribute("name", "DivExternAdm")
             DirectCast(ctrl, IAttributeAccessor).SetAttribute("style", "position: absolute;" & vbCrLf & "        display: none; height: auto; width: auto; box-shadow: rgb(166, 167, 169) 0px 3px 19px 1px;" & vbCrLf & "        background-color: White")
             Dim parser As IParserAccessor = ctrl
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(55874, 1369, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3069, 25, True))
             Return ctrl
         End Function
 
@@ -137,10 +138,10 @@ Namespace ASP
             Dim cleanIpno, cleanDocode, cleanBdcode, cleanStatus As HtmlInputHidden
             Dim externAdm As HtmlGenericControl
             Dim parser As IParserAccessor = __ctrl
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(57243, 1367, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3094, 820, True))
             cleanReason = __BuildControltxtCleanReason()
             parser.AddParsedSubObject(cleanReason)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(58610, 515, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3914, 140, True))
             cleanIpno = __BuildControlhdnCleanIpno()
             parser.AddParsedSubObject(cleanIpno)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                "))
@@ -152,7 +153,7 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                "))
             cleanStatus = __BuildControlhdnCleanStatus()
             parser.AddParsedSubObject(cleanStatus)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(59125, 8780, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(4054, 8, True))
             externAdm = __BuildControlDivExternAdm()
             parser.AddParsedSubObject(externAdm)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf))
