@@ -12,8 +12,8 @@ runuser -u postgres -- psql -tAc "SELECT 1 FROM pg_database WHERE datname = 'nur
     runuser -u postgres -- createdb -O nurseshome nurseshome
 PGOPTIONS=--client-min-messages=warning PGPASSWORD=nurseshome psql -h localhost -U nurseshome -qf src/App_Data/schema.sql nurseshome
 mkdir -p run/tmp
-pkill -f "fastcgi-mono-server4 /applications=/:$PWD/src" || true
-nginx -p "$PWD/run/" -e error.log -c "$PWD/nginx.conf" -s stop 2>/dev/null || true
+pkill -f "fastcgi-mono-server4 /applications=/:$PWD/src" && sleep 1 || true
+nginx -p "$PWD/run/" -e error.log -c "$PWD/nginx.conf" -s stop 2>/dev/null && sleep 1 || true
 nohup fastcgi-mono-server4 /applications=/:"$PWD/src" /socket=tcp:127.0.0.1:9000 > run/fastcgi.log 2>&1 &
 nginx -p "$PWD/run/" -e error.log -c "$PWD/nginx.conf"
 for i in $(seq 60); do curl -sfo /dev/null http://127.0.0.1:8080/Login.aspx && break; sleep 1; done
