@@ -29,6 +29,7 @@ Public Class NursesHomeTests
         Dim sPage As String = objClient.GetStringAsync("NS/NursesHome.aspx?Mode=Clean").Result
         StringAssert.Contains("sOutlet = 'TST1'", sPage)
         StringAssert.Contains("SetScreen('Clean')", sPage)
+        StringAssert.IsMatch("document.title = 'Nurses Home \d\d/\d\d/\d{4} \d\d:\d\d:\d\d [AP]M';", sPage)
         StringAssert.Contains("ContentPlaceHolder1_txtCleanReason", sPage)
         StringAssert.Contains("ContentPlaceHolder1_hdnCleanBdcode", sPage)
         StringAssert.Contains("ContentPlaceHolder1_DivExternAdm", sPage)

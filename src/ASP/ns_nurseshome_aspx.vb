@@ -45,25 +45,25 @@ Namespace ASP
             __w.Write(System.Web.HttpUtility.JavaScriptStringEncode(Request("Mode")))
             __w.Write("'.length != 0) {" & vbCrLf & "                SetScreen('")
             __w.Write(System.Web.HttpUtility.JavaScriptStringEncode(Request("Mode")))
-            Me.WriteUTF8ResourceString(__w, 914, 14, True)
-            System.DateTime.Now.ToString("dd/MM/yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture)
-            Me.WriteUTF8ResourceString(__w, 928, 60, True)
+            Me.WriteUTF8ResourceString(__w, 914, 52, True)
+            __w.Write(System.DateTime.Now.ToString("dd/MM/yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture))
+            Me.WriteUTF8ResourceString(__w, 966, 63, True)
             __w.Write(Session("OutletCode"))
             __w.Write("';" & vbCrLf & "                }" & vbCrLf & "                var callForm = '")
             __w.Write(System.Web.HttpUtility.JavaScriptStringEncode(Request("Module")))
-            Me.WriteUTF8ResourceString(__w, 988, 94, True)
+            Me.WriteUTF8ResourceString(__w, 1029, 94, True)
             __w.Write(System.DateTime.Now.ToString("dd/MM/yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture))
-            Me.WriteUTF8ResourceString(__w, 1082, 51, True)
+            Me.WriteUTF8ResourceString(__w, 1123, 51, True)
             __w.Write(System.DateTime.Now.ToString("dd/MM/yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture))
-            Me.WriteUTF8ResourceString(__w, 1133, 47, True)
+            Me.WriteUTF8ResourceString(__w, 1174, 47, True)
             __w.Write(System.DateTime.Now.ToString("dd/MM/yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture))
-            Me.WriteUTF8ResourceString(__w, 1180, 16, True)
+            Me.WriteUTF8ResourceString(__w, 1221, 16, True)
             __w.Write(Session("OutletCode"))
-            Me.WriteUTF8ResourceString(__w, 1196, 87, True)
+            Me.WriteUTF8ResourceString(__w, 1237, 87, True)
             __w.Write(Session("OutletCode"))
-            Me.WriteUTF8ResourceString(__w, 1283, 100, True)
+            Me.WriteUTF8ResourceString(__w, 1324, 100, True)
             __w.Write(Session("OutletCode"))
-            Me.WriteUTF8ResourceString(__w, 1383, 1686, True)
+            Me.WriteUTF8ResourceString(__w, 1424, 1686, True)
         End Sub
 
         <DebuggerNonUserCode()>
@@ -128,7 +128,7 @@ Namespace ASP
             DirectCast(ctrl, IAttributeAccessor).SetAttribute("name", "DivExternAdm")
             DirectCast(ctrl, IAttributeAccessor).SetAttribute("style", "position: absolute;" & vbCrLf & "        display: none; height: auto; width: auto; box-shadow: rgb(166, 167, 169) 0px 3px 19px 1px;" & vbCrLf & "        background-color: White")
             Dim parser As IParserAccessor = ctrl
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3069, 25, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3110, 25, True))
             Return ctrl
         End Function
 
@@ -138,10 +138,10 @@ Namespace ASP
             Dim cleanIpno, cleanDocode, cleanBdcode, cleanStatus As HtmlInputHidden
             Dim externAdm As HtmlGenericControl
             Dim parser As IParserAccessor = __ctrl
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3094, 820, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3135, 820, True))
             cleanReason = __BuildControltxtCleanReason()
             parser.AddParsedSubObject(cleanReason)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3914, 140, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3955, 140, True))
             cleanIpno = __BuildControlhdnCleanIpno()
             parser.AddParsedSubObject(cleanIpno)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                "))
@@ -153,7 +153,7 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                "))
             cleanStatus = __BuildControlhdnCleanStatus()
             parser.AddParsedSubObject(cleanStatus)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(4054, 8, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(4095, 8, True))
             externAdm = __BuildControlDivExternAdm()
             parser.AddParsedSubObject(externAdm)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf))
