@@ -31,7 +31,7 @@ Partial Class NS_NursesHome
 
     End Sub
 
-    Protected Sub Page_LoadComplete(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.InitComplete
+    Protected Sub Page_InitComplete(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.InitComplete
         OutCode = CStr(Session("OutletCode"))
 
     End Sub
