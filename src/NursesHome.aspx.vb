@@ -59,11 +59,9 @@ Partial Class NS_NursesHome
     Public Shared Function DischargeBedUpdate(paramData As Dictionary(Of String, String)) As String
         Dim objIpBLL As New Cylaza.Mediware.CAS.Domain.InPatientBLL
         Dim objFormO As New GenFunction
-        Dim strTpRe As String
         Try
             If (paramData("BedCode") <> "" Or paramData("RoomCode") <> "") Then
-                strTpRe = objIpBLL.NS_DischargeBedUpdate(paramData("BedCode"), paramData("RoomCode"))
-                DischargeBedUpdate = strTpRe
+                DischargeBedUpdate = objIpBLL.NS_DischargeBedUpdate(paramData("BedCode"), paramData("RoomCode"))
             Else
                 DischargeBedUpdate = "NoData"
             End If
