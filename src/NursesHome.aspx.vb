@@ -58,7 +58,6 @@ Partial Class NS_NursesHome
     <WebMethod()>
     Public Shared Function DischargeBedUpdate(paramData As Dictionary(Of String, String)) As String
         Dim objIpBLL As New Cylaza.Mediware.CAS.Domain.InPatientBLL
-        Dim objFormO As New GenFunction
         Try
             If (paramData("BedCode") <> "" Or paramData("RoomCode") <> "") Then
                 DischargeBedUpdate = objIpBLL.NS_DischargeBedUpdate(paramData("BedCode"), paramData("RoomCode"))
@@ -73,8 +72,6 @@ Partial Class NS_NursesHome
 
     <WebMethod()>
     Public Shared Function CleaningRequest(paramData As Dictionary(Of String, String)) As Boolean
-        Dim objIpBLL As New Cylaza.Mediware.CAS.Domain.InPatientBLL
-        Dim objFormO As New GenFunction
         Dim objcleaningH As New Cylaza.Mediware.CAS.Core.CleaningRequestDto
         Dim objHousekeeping As New Cylaza.Mediware.CAS.Domain.HouseKeepingBLL
         Try
